@@ -100,6 +100,7 @@
         Me.ListView.BackgroundImage = Nothing
         Me.ListView.Font = Nothing
         Me.ListView.HideSelection = False
+        Me.ListView.LabelEdit = True
         Me.ListView.LargeImageList = Me.ImageList
         Me.ListView.Name = "ListView"
         Me.ListView.UseCompatibleStateImageBehavior = False

@@ -303,7 +303,7 @@ Public Class FormSelectFlash
             Exit Sub
         End If
         SaveWindowState()
-        itm = Me.ListView.FocusedItem
+        itm = Me.ListView.SelectedItems(0)
         If Not itm Is Nothing Then
             [Lib] = CType(itm.Tag, LibFlash)
 
@@ -354,7 +354,9 @@ Public Class FormSelectFlash
         If e.Label Is Nothing Then Exit Sub
         Dim lib_elt As LibFlash
         lib_elt = CType(Me.ListView.Items.Item(e.Item).Tag, LibFlash)
-        lib_elt.Description = e.Label
+        ' Mono's label editor keeps the line break of the Enter that ends the edit; a description is
+        ' one line of the .lml file.
+        lib_elt.Description = e.Label.Trim()
     End Sub
 
     Private Sub ListView_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles ListView.KeyDown
@@ -392,6 +394,26 @@ Public Class FormSelectFlash
         SaveWindowState()
     End Sub
 
+    ''' <summary>
+    ''' Gives the dialog back the size stored by SaveWindowState.
+    ''' </summary>
+    Private Sub LoadWindowState()
+        Dim swidth, sheight As String
+        m_kernel.GetApplicationData("FormSelectFlashWidth", swidth)
+        m_kernel.GetApplicationData("FormSelectFlashHeight", sheight)
+        If swidth <> "" And sheight <> "" Then Me.Size = New Size(CInt(swidth), CInt(sheight))
+    End Sub
+
+    ''' <summary>
+    ''' Stores the size and the selected category. SizeChanged calls it before m_kernel is set and
+    ''' before any category is loaded, so the stored category is only replaced by a selected one.
+    ''' </summary>
+    Private Sub SaveWindowState()
+        If m_kernel Is Nothing Then Exit Sub
+        m_kernel.SetApplicationData("FormSelectFlashWidth", CStr(Me.Width))
+        m_kernel.SetApplicationData("FormSelectFlashHeight", CStr(Me.Height))
+        If ListBoxCategories.SelectedIndex >= 0 Then m_kernel.SetApplicationData("LMLDescription", ListBoxCategories.SelectedItem)
+    End Sub
 
 #End Region '"changement fenetre"
 

@@ -147,11 +147,11 @@ Public Class TabFlash
         Dim FormParent As Form = Application.OpenForms.Item(0)
         dlgURL.ShowDialog(FormParent)
         If dlgURL.DialogResult = DialogResult.OK Then
-            m_kernel.PushUndoModifyObject(m_objwrp, False)
             Dim newurl As String = dlgURL.txtURL.Text
 
             If newurl = "" Then Exit Sub
             If newurl = txtFilename.Text Then Exit Sub
+            m_kernel.PushUndoModifyObject(m_objwrp, False)
             m_flash.m_filename = newurl
             ChangeFilenameInForm(m_flash.m_filename)
         End If
