@@ -16,7 +16,6 @@ Public Class Host
     Public ReadOnly Main As New Form With {.Text = "host"}
 
     Public Shared ReadOnly LibFolder As String = Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "Lib")
-    Private Shared s_libMade As Boolean
 
     Shared Sub New()
         If Directory.Exists(LibFolder) Then Exit Sub
@@ -24,8 +23,7 @@ Public Class Host
         For Each f As String In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Lib"))
             File.Copy(f, Path.Combine(LibFolder, Path.GetFileName(f)))
         Next
-        s_libMade = True
-        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() If s_libMade Then Directory.Delete(LibFolder, True)
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Directory.Delete(LibFolder, True)
     End Sub
 
     ''' <summary>Builds the tab for Flash once the test has set its fields.</summary>
