@@ -8,6 +8,17 @@ Public Class FormSelectFlashTests
         Return Host.Find(Of ListView)(f, "ListView").Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
     End Function
 
+    ''' <summary>Opens the library dialog and returns the items listed under category.</summary>
+    Private Shared Function ItemsOf(ByVal h As Host, ByVal category As String) As String()
+        Dim listed As String() = Nothing
+        h.WithLibrary(Sub(f)
+                          Host.Find(Of ListBox)(f, "ListBoxCategories").SelectedItem = category
+                          listed = Items(f)
+                          Host.Click(f, "butCancel")
+                      End Sub)
+        Return listed
+    End Function
+
     Private Shared Sub Rename(ByVal f As FormSelectFlash, ByVal index As Integer, ByVal label As String)
         f.Activate()
         Host.Find(Of ListView)(f, "ListView").Items(index).BeginEdit()
@@ -133,13 +144,7 @@ Public Class FormSelectFlashTests
             Assert.Equal({"}", "", "Flashs {", "Two", "Lib\intro.swf", "", "NULL", "Lib\intro.swf", "", "}"}, lines.Skip(5))
             Assert.Equal(fixedText, File.ReadAllText(fixedFile))
 
-            Dim reloaded As String() = Nothing
-            h.WithLibrary(Sub(f)
-                              Host.Find(Of ListBox)(f, "ListBoxCategories").SelectedItem = "Mine"
-                              reloaded = Items(f)
-                              Host.Click(f, "butCancel")
-                          End Sub)
-            Assert.Equal({"Two", ""}, reloaded)
+            Assert.Equal({"Two", ""}, ItemsOf(h, "Mine"))
         End Using
     End Sub
 
@@ -173,13 +178,7 @@ Public Class FormSelectFlashTests
         Using h As New Host
             h.AddLib("zz.lml", "Description {", "Extra", "Flashs", "Removable", "Lib\thumb.png", "}", "Flashs {", "A", "Lib\a.swf", "", "B", "http://example.org/b.swf")
             h.Open()
-            Dim listed As String() = Nothing
-            h.WithLibrary(Sub(f)
-                              Host.Find(Of ListBox)(f, "ListBoxCategories").SelectedItem = "Extra"
-                              listed = Items(f)
-                              Host.Click(f, "butCancel")
-                          End Sub)
-            Assert.Equal({"A", "B"}, listed)
+            Assert.Equal({"A", "B"}, ItemsOf(h, "Extra"))
         End Using
     End Sub
 

@@ -54,25 +54,24 @@ Public Class TabFlashTests
         End Using
     End Sub
 
-    Private Shared Sub EnterUrl(ByVal h As Host, ByVal url As String, ByRef prefilled As String)
-        Dim seen As String = Nothing
+    ''' <summary>Enters url in the URL dialog and returns what the dialog was prefilled with.</summary>
+    Private Shared Function EnterUrl(ByVal h As Host, ByVal url As String) As String
+        Dim prefilled As String = Nothing
         Host.WhenOpen(Of FormURL)(Function(f) True, Sub(f)
                                                       Dim box As TextBox = Host.Find(Of TextBox)(f, "txtURL")
-                                                      seen = box.Text
+                                                      prefilled = box.Text
                                                       box.Text = url
                                                       Host.Click(f, "butOK")
                                                   End Sub)
         Host.Click(h.Tab, "butUrl")
-        prefilled = seen
-    End Sub
+        Return prefilled
+    End Function
 
     <Fact> Public Sub EnteringAnAddressSetsTheNameAndHidesThePreview()
         Using h As New Host
             h.Flash.m_filename = "Flashs\intro.swf"
             h.Open()
-            Dim prefilled As String = Nothing
-            EnterUrl(h, "http://example.org/a.swf", prefilled)
-            Assert.Equal("", prefilled)
+            Assert.Equal("", EnterUrl(h, "http://example.org/a.swf"))
             Assert.Equal("http://example.org/a.swf", h.Flash.m_filename)
             Assert.False(h.Control(Of Panel)("panPreview2").Visible)
             Assert.Single(h.Kernel.UndoEntries)
@@ -83,10 +82,8 @@ Public Class TabFlashTests
         Using h As New Host
             h.Flash.m_filename = "http://example.org/a.swf"
             h.Open()
-            Dim prefilled As String = Nothing
-            EnterUrl(h, "http://example.org/a.swf", prefilled)
-            Assert.Equal("http://example.org/a.swf", prefilled)
-            EnterUrl(h, "", prefilled)
+            Assert.Equal("http://example.org/a.swf", EnterUrl(h, "http://example.org/a.swf"))
+            EnterUrl(h, "")
             Assert.Equal("http://example.org/a.swf", h.Flash.m_filename)
             Assert.Empty(h.Kernel.UndoEntries)
         End Using
