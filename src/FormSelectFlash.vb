@@ -128,11 +128,12 @@ Public Class FormSelectFlash
     ''' ends the list.
     ''' </summary>
     Private Sub LoadFile(ByVal libfilename As String)
-        Dim r As StreamReader = New StreamReader(libfilename, System.Text.Encoding.UTF8)
+        Dim r As StreamReader = Nothing
         Dim i, j, cpt As Integer
         Dim libelt As LibFlash
         Dim s, stemp As String
         Try
+            r = New StreamReader(libfilename, System.Text.Encoding.UTF8)
             s = r.ReadLine.Trim
             If s <> "Description {" Then
                 r.Close()
@@ -207,7 +208,7 @@ Public Class FormSelectFlash
 
         Catch ex As Exception
         End Try
-        r.Close()
+        If Not r Is Nothing Then r.Close()
 
     End Sub
 
@@ -221,7 +222,7 @@ Public Class FormSelectFlash
         ' it is not added twice.
         LoadFile(apppath & "Lib\default.lml")
 
-        Dim tabfiles() As String
+        Dim tabfiles() As String = New String() {}
         Try
             tabfiles = Directory.GetFiles(apppath & "Lib\", "*.lml")
             For Each fic In tabfiles
@@ -238,7 +239,7 @@ Public Class FormSelectFlash
 
     ''' <summary>
     ''' Rewrites each writable category file whole, in the layout LoadFile reads, with item paths
-    ''' made relative to the program folder.
+    ''' made relative to the program folder. A file deleted since it was loaded is not written again.
     ''' </summary>
     Private Sub SaveLibFiles()
         If (Categories Is Nothing) Then
@@ -249,14 +250,14 @@ Public Class FormSelectFlash
         Dim libelt As LibFlash
         Dim cat As Categorie
         For Each cat In Me.Categories
-            If Not cat.read_only Then
+            If Not cat.read_only And File.Exists(cat.Filename) Then
                 nom = cat.Filename
                 temp = nom
                 Dim w As StreamWriter = New StreamWriter(temp, False, System.Text.Encoding.UTF8)
                 w.Write("Description {" & vbCrLf)
                 w.Write(cat.name & vbCrLf)
                 w.Write("Flashs" & vbCrLf)
-                w.Write("Read_Write" & vbCrLf)
+                w.Write("Read_Write" & If(cat.removable, " Removable", "") & vbCrLf)
                 w.Write(cat.Thumbnail & vbCrLf)
                 w.Write("}" & vbCrLf & vbCrLf)
                 w.Write("Flashs {" & vbCrLf)
@@ -423,11 +424,14 @@ Public Class FormSelectFlash
     ''' sets apppath.
     ''' </summary>
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim tabfiles() As String
+        Dim tabfiles() As String = New String() {}
 
         If m_kernel Is Nothing Then Exit Sub
         If Me.apppath = "" Then Exit Sub
-        tabfiles = Directory.GetFiles(Me.apppath & "Lib\", "*.lml")
+        Try
+            tabfiles = Directory.GetFiles(Me.apppath & "Lib\", "*.lml")
+        Catch
+        End Try
         If Me.NbLML = UBound(tabfiles) Then Exit Sub
         Me.NbLML = UBound(tabfiles)
         SaveLibFiles()

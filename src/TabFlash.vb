@@ -65,6 +65,7 @@ Public Class TabFlash
         Dim formdlg As New FormSelectFlash(m_kernel)
         Dim FormParent As Form = Application.OpenForms.Item(0)
         Dim result As DialogResult = formdlg.ShowDialog(FormParent)
+        formdlg.Dispose()
         If result <> DialogResult.OK Then Exit Sub
         If formdlg.FlashSelect Is Nothing Then Exit Sub
         ' The undo snapshot is taken before m_filename changes, so undo restores the previous
@@ -141,20 +142,21 @@ Public Class TabFlash
     End Sub
 
     Private Sub butUrl_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butUrl.Click
-        Dim dlgURL As New FormURL(m_kernel)
-        ' The current name goes into the URL box only when it is not a local path.
-        If txtFilename.Text.IndexOf("\") = -1 Then dlgURL.txtURL.Text = txtFilename.Text
-        Dim FormParent As Form = Application.OpenForms.Item(0)
-        dlgURL.ShowDialog(FormParent)
-        If dlgURL.DialogResult = DialogResult.OK Then
-            Dim newurl As String = dlgURL.txtURL.Text
+        Using dlgURL As New FormURL(m_kernel)
+            ' The current name goes into the URL box only when it is not a local path.
+            If txtFilename.Text.IndexOf("\") = -1 Then dlgURL.txtURL.Text = txtFilename.Text
+            Dim FormParent As Form = Application.OpenForms.Item(0)
+            dlgURL.ShowDialog(FormParent)
+            If dlgURL.DialogResult = DialogResult.OK Then
+                Dim newurl As String = dlgURL.txtURL.Text
 
-            If newurl = "" Then Exit Sub
-            If newurl = txtFilename.Text Then Exit Sub
-            m_kernel.PushUndoModifyObject(m_objwrp, False)
-            m_flash.m_filename = newurl
-            ChangeFilenameInForm(m_flash.m_filename)
-        End If
+                If newurl = "" Then Exit Sub
+                If newurl = txtFilename.Text Then Exit Sub
+                m_kernel.PushUndoModifyObject(m_objwrp, False)
+                m_flash.m_filename = newurl
+                ChangeFilenameInForm(m_flash.m_filename)
+            End If
+        End Using
 
     End Sub
 

@@ -128,6 +128,7 @@ Public Class FormSelectFlashTests
     <Fact> Public Sub RenamedLabelsAreSavedToWritableFilesOnlyAndReloaded()
         Using h As New Host
             Dim mine As String = h.AddLib("zz.lml", Writable)
+            Dim removable As String = h.AddLib("zw.lml", "Description {", "Kept", "Flashs", "Read_Write Removable", "}", "Flashs {", "K", "Lib\intro.swf", "}")
             Dim fixedText As String = "Description {" & vbLf & "Fixed" & vbLf & "Flashs" & vbLf & "}" & vbLf & "Flashs {" & vbLf & "F" & vbLf & "Lib\intro.swf" & vbLf & "}" & vbLf
             Dim fixedFile As String = h.AddLib("zy.lml")
             File.WriteAllText(fixedFile, fixedText)
@@ -143,6 +144,7 @@ Public Class FormSelectFlashTests
             Assert.Equal({"Description {", "Mine", "Flashs", "Read_Write"}, lines.Take(4))
             Assert.Equal({"}", "", "Flashs {", "Two", "Lib\intro.swf", "", "NULL", "Lib\intro.swf", "", "}"}, lines.Skip(5))
             Assert.Equal(fixedText, File.ReadAllText(fixedFile))
+            Assert.Equal("Read_Write Removable", File.ReadAllLines(removable)(3))
 
             Assert.Equal({"Two", ""}, ItemsOf(h, "Mine"))
         End Using
@@ -171,6 +173,24 @@ Public Class FormSelectFlashTests
             Assert.Equal({"Added", "Flash movies", "Mine"}, seen(0).OrderBy(Function(c) c))
             Assert.Equal({"Two", ""}, seen(1))
             Assert.Equal({"Flash movies", "Mine"}, seen(2).OrderBy(Function(c) c))
+        End Using
+    End Sub
+
+    <Fact> Public Sub AMissingLibraryFolderOpensAnEmptyDialog()
+        Using h As New Host
+            h.Open()
+            Directory.Move(Host.LibFolder, Host.LibFolder & ".off")
+            Dim listed As String() = Nothing
+            Try
+                Host.WhenOpen(Of FormSelectFlash)(Function(f) Form.ActiveForm Is f, Sub(f)
+                                                                                       listed = Categories(f)
+                                                                                       Host.Click(f, "butCancel")
+                                                                                   End Sub)
+                Host.Click(h.Tab, "btnSelFromLib")
+            Finally
+                Directory.Move(Host.LibFolder & ".off", Host.LibFolder)
+            End Try
+            Assert.Equal(New String() {}, listed)
         End Using
     End Sub
 
