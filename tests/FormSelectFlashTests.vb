@@ -182,11 +182,10 @@ Public Class FormSelectFlashTests
             Directory.Move(Host.LibFolder, Host.LibFolder & ".off")
             Dim listed As String() = Nothing
             Try
-                Host.WhenOpen(Of FormSelectFlash)(Function(f) Form.ActiveForm Is f, Sub(f)
-                                                                                       listed = Categories(f)
-                                                                                       Host.Click(f, "butCancel")
-                                                                                   End Sub)
-                Host.Click(h.Tab, "btnSelFromLib")
+                h.WithLibrary(Sub(f)
+                                  listed = Categories(f)
+                                  Host.Click(f, "butCancel")
+                              End Sub)
             Finally
                 Directory.Move(Host.LibFolder & ".off", Host.LibFolder)
             End Try

@@ -99,9 +99,9 @@ Public Class Host
         Return file
     End Function
 
-    ''' <summary>Opens the library dialog and runs action once its categories are listed.</summary>
+    ''' <summary>Opens the library dialog and runs action once it is active, which is when it loads its library.</summary>
     Public Sub WithLibrary(ByVal action As Action(Of FormSelectFlash))
-        WhenOpen(Of FormSelectFlash)(Function(f) Find(Of ListBox)(f, "ListBoxCategories").Items.Count > 0, action)
+        WhenOpen(Of FormSelectFlash)(Function(f) Form.ActiveForm Is f, action)
         Click(Tab, "btnSelFromLib")
     End Sub
 
