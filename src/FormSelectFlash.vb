@@ -129,9 +129,8 @@ Public Class FormSelectFlash
     ''' </summary>
     Private Sub LoadFile(ByVal libfilename As String)
         Dim r As StreamReader = Nothing
-        Dim i, j, cpt As Integer
         Dim libelt As LibFlash
-        Dim s, stemp As String
+        Dim s As String
         Try
             r = New StreamReader(libfilename, System.Text.Encoding.UTF8)
             s = r.ReadLine.Trim
@@ -246,14 +245,12 @@ Public Class FormSelectFlash
             Exit Sub
         End If
         Dim i, u As Integer
-        Dim nom, temp As String
+        Dim temp As String
         Dim libelt As LibFlash
         Dim cat As Categorie
         For Each cat In Me.Categories
             If Not cat.read_only And File.Exists(cat.Filename) Then
-                nom = cat.Filename
-                temp = nom
-                Dim w As StreamWriter = New StreamWriter(temp, False, System.Text.Encoding.UTF8)
+                Dim w As StreamWriter = New StreamWriter(cat.Filename, False, System.Text.Encoding.UTF8)
                 w.Write("Description {" & vbCrLf)
                 w.Write(cat.name & vbCrLf)
                 w.Write("Flashs" & vbCrLf)
@@ -291,7 +288,7 @@ Public Class FormSelectFlash
     End Sub
 
     ''' <summary>
-    ''' Needs exactly one selected item. The file is copied into the project's "Flashs" folder; if
+    ''' Needs exactly one selected item. The file is myerr into the project's "Flashs" folder; if
     ''' the copy fails, the dialog stays open and FlashSelect is cleared.
     ''' </summary>
     Private Sub butOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butOK.Click
