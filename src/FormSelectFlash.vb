@@ -288,11 +288,11 @@ Public Class FormSelectFlash
     End Sub
 
     ''' <summary>
-    ''' Needs exactly one selected item. The file is myerr into the project's "Flashs" folder; if
+    ''' Needs exactly one selected item. The file is copied into the project's "Flashs" folder; if
     ''' the copy fails, the dialog stays open and FlashSelect is cleared.
     ''' </summary>
     Private Sub butOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butOK.Click
-        Dim myerr As Boolean
+        Dim copied As Boolean
 
         Dim itm As ListViewItem
         Dim [Lib] As LibFlash
@@ -307,8 +307,8 @@ Public Class FormSelectFlash
 
             Dim destfic As String
             Dim oHelpers As New LMWebCreatorKernelRes11.VBHelpers
-            myerr = oHelpers.CopyFileSrcToDest(Me.Parent, Me.m_kernel, "Flashs", [Lib].Filename, destfic)
-            If myerr = False Then
+            copied = oHelpers.CopyFileSrcToDest(Me.Parent, Me.m_kernel, "Flashs", [Lib].Filename, destfic)
+            If copied = False Then
                 FlashSelect = Nothing
                 Exit Sub
             End If
