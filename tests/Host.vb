@@ -48,8 +48,8 @@ Public Class Host
 
     ''' <summary>
     ''' From inside the modal loop that the next call opens: once an open form of type T satisfies
-    ''' ready, runs action on it. After 20 s every modal form is closed, so a broken job fails
-    ''' instead of hanging.
+    ''' ready, runs action on it. After 20 s every modal form is closed, so a test whose dialog
+    ''' misbehaves fails instead of hanging.
     ''' </summary>
     Public Shared Sub WhenOpen(Of T As Form)(ByVal ready As Func(Of T, Boolean), ByVal action As Action(Of T))
         Dim deadline As Date = Now.AddSeconds(20)
