@@ -15,7 +15,7 @@ Namespace LMHypKernelWrp11
         End Sub
 
         Public Sub GetApplicationData(ByVal name As String, ByRef value As String)
-            If Not m_data.TryGetValue(name, value) Then value = Nothing
+            m_data.TryGetValue(name, value)
         End Sub
 
         Public Sub SetApplicationData(ByVal name As String, ByVal value As String)
