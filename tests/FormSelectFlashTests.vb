@@ -129,9 +129,8 @@ Public Class FormSelectFlashTests
         Using h As New Host
             Dim mine As String = h.AddLib("zz.lml", Writable)
             Dim removable As String = h.AddLib("zw.lml", "Description {", "Kept", "Flashs", "Read_Write Removable", "}", "Flashs {", "K", "Lib\intro.swf", "}")
-            Dim fixedText As String = "Description {" & vbLf & "Fixed" & vbLf & "Flashs" & vbLf & "}" & vbLf & "Flashs {" & vbLf & "F" & vbLf & "Lib\intro.swf" & vbLf & "}" & vbLf
-            Dim fixedFile As String = h.AddLib("zy.lml")
-            File.WriteAllText(fixedFile, fixedText)
+            Dim fixedFile As String = h.AddLib("zy.lml", "Description {", "Fixed", "Flashs", "Read_Only", "}", "Flashs {", "F", "Lib\intro.swf", "}")
+            Dim fixedText As String = File.ReadAllText(fixedFile)
             h.Open()
             h.WithLibrary(Sub(f)
                               Host.Find(Of ListBox)(f, "ListBoxCategories").SelectedItem = "Fixed"
